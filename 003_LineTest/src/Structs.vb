@@ -37,6 +37,7 @@ End Enum
 ''' Each value is one bit, so the values may be combined with Or.
 ''' </summary>
 Public Enum CHLWDOG As Integer  ' 呼切替優先動作(Watch dog enable bit)
+  OFF = &H0
   bitAnsEnable = &H1
   bitErrReset = &H2
 End Enum

@@ -5,11 +5,6 @@ Partial Public Class frmMain
 
     'Required by the Windows Form Designer
 
-    ''' <summary>
-    ''' The system port takes the number after the last normal port, so 61.
-    ''' </summary>
-    Public Const SYSTEM_CHL_NUM As Integer = NORMAL_CHL_MAX + 1
-
     Dim m_nDllVer As Integer = 0
     Dim m_hWtmx As Integer = -1
     ''' <summary>

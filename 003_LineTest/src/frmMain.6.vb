@@ -13,10 +13,6 @@ Partial Public Class frmMain
 
 #Region "Constant define"
 
-    ''' <summary>
-    ''' In milliseconds: 1 * 1000 is one second between attach attempts.
-    ''' </summary>
-    Public Const ATTACH_TIME As Integer = 1 * 1000 ' 1[s]間隔
 
 #End Region
 
