@@ -60,9 +60,9 @@ Public Class frmMain
 
         '実行ファイルのディレクトリ名を取得
         m_strProgDir = Application.ExecutablePath
-        ' The trailing backslash is kept so that file names can be appended directly. With no
-        ' backslash, or only one at index 0, the path is left as it is.
-        nPos = m_strProgDir.LastIndexOf("\")
+        ' The trailing directory separator is kept so that file names can be appended directly.
+        ' With no separator, or only one at index 0, the path is left as it is.
+        nPos = m_strProgDir.LastIndexOf(IO.Path.DirectorySeparatorChar)
         If nPos > 0 Then
             m_strProgDir = m_strProgDir.Remove(nPos + 1)
         End If

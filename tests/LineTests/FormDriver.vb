@@ -28,6 +28,8 @@ Public Class FormDriver
         Console.SetOut(m_out)
         Me.Form = form
         form.Show()
+        ' The test raises the device timer's ticks itself, also while a modal window is open.
+        Ctl(Of Timer)("tmrDevice").Enabled = False
     End Sub
 
     ''' <summary>
@@ -55,12 +57,57 @@ Public Class FormDriver
     Public Sub Tick(Optional ByVal n As Integer = 1)
         Dim tmr As Timer = Ctl(Of Timer)("tmrDevice")
         For i As Integer = 1 To n
-            GetType(Timer).GetMethod("OnTick", ANY).Invoke(tmr, New Object() {EventArgs.Empty})
+            Raise(tmr, "OnTick")
         Next
     End Sub
 
+    ''' <summary>
+    ''' Raises a control's Click, also where its tab page is not shown.
+    ''' </summary>
     Public Sub Click(ByVal strName As String)
-        Ctl(Of Button)(strName).PerformClick()
+        Raise(Ctl(Of Control)(strName), "OnClick")
+    End Sub
+
+    Public Shared Sub Raise(ByVal ctrl As Object, ByVal strOnEvent As String)
+        ctrl.GetType().GetMethod(strOnEvent, ANY, Nothing, {GetType(EventArgs)}, Nothing).Invoke(ctrl, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Runs act, answering the modal window it opens (a message box or a file dialog) with answer.
+    ''' </summary>
+    Public Shared Sub AnswerModal(ByVal act As Action, ByVal answer As Action(Of Form))
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 Dim dlg As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                                 If dlg Is Nothing Then Exit Sub
+                                 tmr.Stop()
+                                 answer(dlg)
+                             End Sub
+        tmr.Start()
+        act()
+        tmr.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Runs act and gives the text of the message box it shows (Nothing when none).
+    ''' </summary>
+    Public Shared Function MessageOf(ByVal act As Action) As String
+        Dim strMessage As String = Nothing
+        AnswerModal(act, Sub(dlg)
+                             strMessage = String.Join("|", dlg.GetType().GetFields(ANY).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(dlg))).Where(Function(t) t <> ""))
+                             dlg.Close()
+                         End Sub)
+        Return strMessage
+    End Function
+
+    ''' <summary>
+    ''' Runs act and chooses strFile in the file dialog it opens.
+    ''' </summary>
+    Public Shared Sub ChooseFile(ByVal act As Action, ByVal strFile As String)
+        AnswerModal(act, Sub(dlg)
+                             dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = strFile
+                             dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                         End Sub)
     End Sub
 
     Public Shared Function Lines(ByVal lst As ListView) As String()
