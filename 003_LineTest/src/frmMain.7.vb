@@ -732,8 +732,8 @@ NextChl:
         nFlag = anSearchFlag(nID)
 
         If (nFlag = 0) Then
-            ' The first combo entry, terminal number, is marked by adding &H8000 to the flags.
-            If (cmbExtLineChl.SelectedIndex = 0) Then
+            ' The second combo entry, terminal number, is marked by adding &H8000 to the flags.
+            If (cmbExtLineChl.SelectedIndex = 1) Then
                 nExFlag = nExFlag + &H8000
                 strParam = " 内線端末番号"
             Else

@@ -47,8 +47,19 @@ Public Class FormDriver
         Return CType(Form.GetType().GetField(strName, ANY).GetValue(Form), T)
     End Function
 
+    ''' <summary>
+    ''' Calls a method of the form: the overload whose parameter types are the arguments' own, else
+    ''' the one that takes them.
+    ''' </summary>
     Public Function CallPrivate(ByVal strName As String, ByVal ParamArray args() As Object) As Object
-        Return Form.GetType().GetMethod(strName, ANY).Invoke(Form, args)
+        Dim methods = Form.GetType().GetMethods(ANY).Where(Function(m) m.Name = strName AndAlso m.GetParameters().Length = args.Length)
+        Dim fits = Function(m As MethodInfo, bExact As Boolean) m.GetParameters().Select(
+            Function(p, i)
+                Dim t As Type = If(p.ParameterType.IsByRef, p.ParameterType.GetElementType(), p.ParameterType)
+                Return If(bExact, t Is args(i).GetType(), t.IsInstanceOfType(args(i)))
+            End Function).All(Function(b) b)
+        Dim method As MethodInfo = If(methods.FirstOrDefault(Function(m) fits(m, True)), methods.First(Function(m) fits(m, False)))
+        Return method.Invoke(Form, args)
     End Function
 
     ''' <summary>
