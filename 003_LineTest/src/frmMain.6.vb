@@ -13,7 +13,6 @@ Partial Public Class frmMain
 
 #Region "Constant define"
 
-
 #End Region
 
 #Region "Controls"

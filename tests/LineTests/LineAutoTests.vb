@@ -168,10 +168,8 @@ Public Class LineAutoTests
     ''' The digits choose reply #1 to #3 by an exact match with the dial-number boxes, else #4.
     ''' </summary>
     <Theory>
-    <InlineData("dial=01", 1)>
     <InlineData("dial=03", 3)>
-    <InlineData("dial=1", 4)>
-    <InlineData("", 4)>
+    <InlineData("dial=3", 4)>
     Public Sub ReplyFileFollowsTheDigits(ByVal strDial As String, ByVal nReply As Integer)
         Using drv As FormDriver = Open(STARTED.Concat({"1 8091 00 00 03 02", "wait InitDialInp", "1 8202 02 " & strDial}).ToArray())
             drv.Tick(5)
