@@ -209,10 +209,10 @@ Public Class Wtmx
             data.AddRange(para)
         End If
         Dim nCode As Integer = Convert.ToInt32(strTok(1), 16)
-        Queue(CInt(strTok(0)), CShort(If(nCode > &H7FFF, nCode - &H10000, nCode)), data.ToArray())
+        QueueCmd(CInt(strTok(0)), CShort(If(nCode > &H7FFF, nCode - &H10000, nCode)), data.ToArray())
     End Sub
 
-    Private Shared Sub Queue(ByVal nChl As Integer, ByVal wCommand As Short, ByVal caData() As Byte)
+    Private Shared Sub QueueCmd(ByVal nChl As Integer, ByVal wCommand As Short, ByVal caData() As Byte)
         Dim chlCmd As New CHLCMD
         chlCmd.wCommand = wCommand
         chlCmd.dwStatus = 2
@@ -242,11 +242,18 @@ Public Class Wtmx
         Next
         Console.WriteLine("{0}({1})", strName, String.Join(", ", strArgs))
         If strName = s_strWait Then s_strWait = Nothing
+        Return IsOpen(hWtmx, True)
+    End Function
+
+    ''' <summary>
+    ''' ハンドル (とデバイス接続) の確認: 不可なら GetLastError の値を設定する
+    ''' </summary>
+    Private Shared Function IsOpen(ByVal hWtmx As Integer, ByVal bNeedDevice As Boolean) As Boolean
         If hWtmx <> s_hOpen Then
             s_nLastError = ERR_HANDLE
             Return False
         End If
-        If Not s_bAttached Then
+        If bNeedDevice AndAlso Not s_bAttached Then
             s_nLastError = ERR_NOT_READY
             Return False
         End If
@@ -290,10 +297,7 @@ Public Class Wtmx
     ''' 1=接続完了, 2=接続中, 256=未接続
     ''' </summary>
     Public Shared Function AttachDeviceHandle(ByVal hWtmx As Integer) As Integer
-        If hWtmx <> s_hOpen Then
-            s_nLastError = ERR_HANDLE
-            Return -1
-        End If
+        If Not IsOpen(hWtmx, False) Then Return -1
         Pump()
         If Not s_bAttached Then Return 256
         If s_bNewAttach Then
@@ -307,10 +311,7 @@ Public Class Wtmx
     ''' 2=接続中, 256=取外
     ''' </summary>
     Public Shared Function CheckDeviceHandle(ByVal hWtmx As Integer) As Integer
-        If hWtmx <> s_hOpen Then
-            s_nLastError = ERR_HANDLE
-            Return 0
-        End If
+        If Not IsOpen(hWtmx, False) Then Return 0
         Pump()
         If s_bAttached Then Return 2
         s_bDetachSeen = True
@@ -333,10 +334,7 @@ Public Class Wtmx
     ''' 通知の受信: 無ければ dwSize=0
     ''' </summary>
     Public Shared Function GetReceiveCommand(ByVal hWtmx As Integer, ByVal nChl As Integer, ByRef chlCmd As CHLCMD) As Integer
-        If hWtmx <> s_hOpen OrElse Not s_bAttached Then
-            s_nLastError = If(hWtmx <> s_hOpen, ERR_HANDLE, ERR_NOT_READY)
-            Return -1
-        End If
+        If Not IsOpen(hWtmx, True) Then Return -1
         Pump()
         chlCmd.dwSize = 0
         If s_cmdQueue.ContainsKey(nChl) AndAlso s_cmdQueue(nChl).Count > 0 Then chlCmd = s_cmdQueue(nChl).Dequeue()
@@ -524,7 +522,7 @@ Public Class Wtmx
     ''' </summary>
     Private Shared Function EndVoice(ByVal nChl As Integer, ByVal wEndCmd As Short, ByVal nCause As Integer) As Integer
         s_vocCause(nChl) = nCause
-        Queue(nChl, wEndCmd, New Byte() {})
+        QueueCmd(nChl, wEndCmd, New Byte() {})
         Return 0
     End Function
 

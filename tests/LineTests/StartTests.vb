@@ -14,19 +14,23 @@ Public Class StartTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub LineAutoLogsAttachInSystemMonitor()
-        Using drv As New FormDriver(New LineAuto.frmMain, DEVICE)
+    ''' <summary>
+    ''' LineAuto and LineTest log the attach in their system monitor.
+    ''' </summary>
+    Private Shared Sub AssertSystemMonitorShowsAttach(ByVal form As Form)
+        Using drv As New FormDriver(form, DEVICE)
             drv.Tick()
             Assert.Equal({"==== デバイス接続 VocChl=4, MovChl=2"}, FormDriver.Lines(drv.Ctl(Of ListView)("lstSysMon")))
         End Using
     End Sub
 
     <Fact>
+    Public Sub LineAutoLogsAttachInSystemMonitor()
+        AssertSystemMonitorShowsAttach(New LineAuto.frmMain)
+    End Sub
+
+    <Fact>
     Public Sub LineTestLogsAttachInSystemMonitor()
-        Using drv As New FormDriver(New LineTest.frmMain, DEVICE)
-            drv.Tick()
-            Assert.Equal({"==== デバイス接続 VocChl=4, MovChl=2"}, FormDriver.Lines(drv.Ctl(Of ListView)("lstSysMon")))
-        End Using
+        AssertSystemMonitorShowsAttach(New LineTest.frmMain)
     End Sub
 End Class
