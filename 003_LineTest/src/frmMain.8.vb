@@ -56,11 +56,11 @@ Partial Public Class frmMain
                 arrDtmfTime(i) = IntTryParse(txtBox.Text)
                 If (arrDtmfTime(i) < 0) Then arrDtmfTime(i) = 0
                 If (arrDtmfTime(i) > UShort.MaxValue) Then arrDtmfTime(i) = UShort.MaxValue
+                txtBox.Text = arrDtmfTime(i).ToString
                 ' Values above Short.MaxValue are folded into the negative range so CShort below
                 ' cannot overflow while the 16-bit pattern stays the same. For example, 40000
                 ' becomes -25536.
                 If (arrDtmfTime(i) > Short.MaxValue) Then arrDtmfTime(i) -= 65536
-                txtBox.Text = arrDtmfTime(i).ToString
             End If
         Next
 
@@ -617,8 +617,9 @@ Partial Public Class frmMain
 
     Private Sub SetChlMonText(ByVal nChlNum As Integer, ByVal strText As String, ByVal nKind As MONKIND)
         Dim chlInfo As CHL_TBL.INFO = m_chlInfo(nChlNum)
-        Dim listResult As ListView = chlInfo.lstChlMonSafe
-        ' Channels without their own list view, such as the system entry, log to lstSysMon.
+        Dim listResult As ListView = If(chlInfo Is Nothing, Nothing, chlInfo.lstChlMonSafe)
+        ' Channels without their own list view, such as the system entry or a number outside the
+        ' table, log to lstSysMon.
         If (listResult Is Nothing) Then
             listResult = lstSysMon
         End If

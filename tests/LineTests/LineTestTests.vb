@@ -369,6 +369,19 @@ Public Class LineTestTests
     End Sub
 
     <Fact>
+    Public Sub DtmfTimesAboveShortStayInTheirBoxesForTheNextStart()
+        Using drv As FormDriver = Open()
+            Text(drv, "txtDtmfNum").Text = "12"
+            Text(drv, "txtDtmfTime_0").Text = "40000"
+            Text(drv, "txtDtmfTime_1").Text = "70000"
+            drv.Click("btnDtmfOutStart")
+            Assert.Equal({"40000", "65535"}, {Text(drv, "txtDtmfTime_0").Text, Text(drv, "txtDtmfTime_1").Text})
+            drv.Click("btnDtmfOutStart")
+            Assert.Contains(String.Join(NL, "StartDtmfOut(1, 1, 12, -25536, -1)", "StartDtmfOut(1, 1, 12, -25536, -1)"), drv.Output)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub VoicePlayRecordLevelAndStop()
         Using drv As FormDriver = Open()
             Dim strRec As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".wav")
@@ -453,6 +466,17 @@ Public Class LineTestTests
             Assert.Equal({"eXe> ﾁｬﾈﾙ結合取得<1> = 成功", "     2D, -3D, 0, 0, 0", "eXe> 内線通話ﾓﾆﾀ接続<0> 双方向通話"}, Monitor(drv, 2))
             Assert.Contains("CombineChannel(1, 0, 1, {131074 196611}, 2)", drv.Output)
             Assert.EndsWith("SetTelMonitor(1, 2, 0, 3, 0)", drv.Output.Trim())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TelephoneMonitorOnAChannelOutsideTheTableLogsToTheSystemMonitor()
+        Using drv As FormDriver = Open()
+            Text(drv, "txtMixTelChl").Text = "70"
+            Text(drv, "txtMixMonChl").Text = "4"
+            drv.Click("btnMixMonSet")
+            Assert.Equal("eXe> 内線通話ﾓﾆﾀ接続<4> 受話ﾓﾆﾀのみ", FormDriver.Lines(drv.Ctl(Of ListView)("lstSysMon")).Last())
+            Assert.EndsWith("SetTelMonitor(1, 70, 4, 0, 0)", drv.Output.Trim())
         End Using
     End Sub
 
