@@ -97,6 +97,7 @@ Public Class frmMain
                     m_strProgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation _
                 )
             Me.Close()                                              '異常終了
+            Exit Sub
         End If
 
         '例）デバイス制御ハンドルを作成(デバイスロケータが0、デバイスIDが0)
@@ -111,6 +112,7 @@ Public Class frmMain
                     m_strProgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation _
                 )
             Me.Close()                                              '異常終了
+            Exit Sub
         End If
 
         ' All channels start removed and idle. They become usable only through the attach, ready

@@ -85,6 +85,7 @@ Public Class frmMain
 		If m_nDllVer < &H1000301 Then
 			MessageBox.Show("本アプリケーションの実行には、バージョン1.0.3.1以上のDLLドライバが必要です。", Me.GetType().Assembly.Location, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 			Me.Close()
+			Exit Sub
 		End If
 
 		' デバイス制御ハンドル作成 (OPEN後はクローズ信号でデバイス制御)
@@ -93,6 +94,7 @@ Public Class frmMain
 		If m_hWtmx = -1 Then
 			MessageBox.Show("デバイス制御ハンドルの作成に失敗しました。", Me.GetType().Assembly.Location, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 			Me.Close()
+			Exit Sub
 		End If
 
 		' デバイス検出タイマー起動

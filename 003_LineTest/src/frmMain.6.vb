@@ -297,6 +297,7 @@ Partial Public Class frmMain
         If m_nDllVer < &H1000301 Then
             MessageBox.Show("本アプリケーションの実行には、バージョン1.0.3.1以上のDLLドライバが必要です。", Me.GetType().Assembly.Location, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Close()
+            Exit Sub
         End If
 
         m_hWtmx = WtMx6Lib.Wtmx.CreateDeviceHandle(0, 0, 1)
@@ -305,6 +306,7 @@ Partial Public Class frmMain
         If m_hWtmx = -1 Then
             MessageBox.Show("デバイス制御ハンドルの作成に失敗しました。", Me.GetType().Assembly.Location, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Close()
+            Exit Sub
         End If
 
         ' Attaching the device is left to the timer, which retries every ATTACH_TIME ms, so the

@@ -207,10 +207,11 @@ Partial Public Class frmMain
 
     Private Sub btnVocPlayLevelGet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
                  Handles btnVocPlayLevelGet.Click
-        Dim cSpLevel As Byte = GetVocPlayLevelVal()
+        Dim cSpLevel As Byte
 
-        If (Wtmx.SetLevel(m_hWtmx, m_nCtrlChl, LEVELTYPE.VocSpeaker, cSpLevel) = True) Then
-            Dim strCmdInfo As String = "再生レベル設定<" & cSpLevel.ToString & ">"
+        If (Wtmx.GetLevel(m_hWtmx, m_nCtrlChl, LEVELTYPE.VocSpeaker, cSpLevel) = True) Then
+            txtVocPlayLevel.Text = cSpLevel.ToString
+            Dim strCmdInfo As String = "再生レベル取得<" & cSpLevel.ToString & ">"
             SetChlMonText(m_nCtrlChl, strCmdInfo, MONKIND.Exe)
         End If
 

@@ -406,14 +406,15 @@ Partial Public Class frmMain
         If (i >= 0) And (idsName.subTbl IsNot Nothing) Then
           Dim strText2 As String
           Dim idsValue As IDSTR = IDSTR.FindIndex(idsName.subTbl, chlCmd.caData(1))
-          ' An unknown cause borrows the auto-dial wording. Code 1 is forced, and only the text
-          ' between the first '(' and the last ')' is kept. For example, "X(Y)" gives "Y". Without
-          ' brackets the whole string is kept.
+          ' An unknown cause borrows the auto-dial wording. Code 1 is used for the lookup and the
+          ' caller's code is restored, and only the text between the first '(' and the last ')' is
+          ' kept. For example, "X(Y)" gives "Y". Without brackets the whole string is kept.
           If (idsValue Is Nothing) Then
             Dim value As String = ""
+            Dim cCode As Byte = chlCmd.caData(0)
             chlCmd.caData(0) = 1
             GetCallEndText(chlCmd, value)
-            chlCmd.caData(0) = 1
+            chlCmd.caData(0) = cCode
 
             Dim j As Integer = value.IndexOf("("c)
             If (0 > j) Then j = 0 Else j += 1

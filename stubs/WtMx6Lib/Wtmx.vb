@@ -19,7 +19,7 @@ Public Enum VOCTYPE As Integer
 End Enum
 
 ''' <summary>
-''' レベルの種別 (SetLevel)
+''' レベルの種別 (SetLevel, GetLevel)
 ''' </summary>
 Public Enum LEVELTYPE As Integer
     VocSpeaker
@@ -149,6 +149,7 @@ Public Class Wtmx
     Private Shared s_vocCause As New Dictionary(Of Integer, Integer)
     Private Shared s_groupTbl As New Dictionary(Of Integer, List(Of Integer))
     Private Shared s_insInfo As New Dictionary(Of String, String)
+    Private Shared s_levelTbl As New Dictionary(Of String, Byte)
 
     ''' <summary>
     ''' スクリプトを、待ちの行 (wait, 通知の残る detach, 未通知の取外後の attach) まで進める
@@ -262,24 +263,31 @@ Public Class Wtmx
 #End Region
 
 #Region "デバイス制御"
+    ''' <summary>
+    ''' DLLドライバのバージョン: 環境変数 WTMX_DLL_VERSION (16進)、無ければ v1.0.3.1
+    ''' </summary>
     Public Shared Function GetDllVersion() As Integer
-        Return &H1000301
+        Return Convert.ToInt32(If(Environment.GetEnvironmentVariable("WTMX_DLL_VERSION"), "1000301"), 16)
     End Function
 
     Public Shared Function GetLastError() As Integer
         Return s_nLastError
     End Function
 
+    ''' <summary>
+    ''' 環境変数 WTMX_NO_DRIVER があれば、ドライバ未起動で作成失敗 (-1)
+    ''' </summary>
     Public Shared Function CreateDeviceHandle(ByVal nLocator As Integer, ByVal nDeviceID As Integer, ByVal nMode As Integer) As Integer
+        Console.WriteLine("CreateDeviceHandle({0}, {1}, {2})", nLocator, nDeviceID, nMode)
+        If Environment.GetEnvironmentVariable("WTMX_NO_DRIVER") IsNot Nothing Then Return -1
         Dim strFile As String = Environment.GetEnvironmentVariable("WTMX_DEVICE")
         s_strLines = Nothing
         If Not String.IsNullOrEmpty(strFile) AndAlso File.Exists(strFile) Then s_strLines = File.ReadAllLines(strFile)
         s_nLine = 0 : s_strWait = Nothing
         s_bAttached = (s_strLines IsNot Nothing) : s_bNewAttach = s_bAttached : s_bDetachSeen = False
         s_devInfo = New DEVICE_HANDLE_INFO With {.dwSysChlNum = 61}
-        s_cmdQueue.Clear() : s_vocCause.Clear() : s_groupTbl.Clear() : s_insInfo.Clear()
+        s_cmdQueue.Clear() : s_vocCause.Clear() : s_groupTbl.Clear() : s_insInfo.Clear() : s_levelTbl.Clear()
         s_hOpen = 1
-        Console.WriteLine("CreateDeviceHandle({0}, {1}, {2})", nLocator, nDeviceID, nMode)
         Return s_hOpen
     End Function
 
@@ -506,7 +514,18 @@ Public Class Wtmx
     End Function
 
     Public Shared Function SetLevel(ByVal hWtmx As Integer, ByVal nChl As Integer, ByVal nType As Integer, ByVal cLevel As Byte) As Boolean
-        Return Exec("SetLevel", hWtmx, nChl, nType, cLevel)
+        If Not Exec("SetLevel", hWtmx, nChl, nType, cLevel) Then Return False
+        s_levelTbl(nChl & " " & nType) = cLevel
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' レベルの取得: そのチャネルと種別に SetLevel で設定した値 (未設定は 0)
+    ''' </summary>
+    Public Shared Function GetLevel(ByVal hWtmx As Integer, ByVal nChl As Integer, ByVal nType As Integer, ByRef cLevel As Byte) As Boolean
+        If Not Exec("GetLevel", hWtmx, nChl, nType) Then Return False
+        s_levelTbl.TryGetValue(nChl & " " & nType, cLevel)
+        Return True
     End Function
 
     Public Shared Function ChangeVoiceMonitor(ByVal hWtmx As Integer, ByVal nChl As Integer, ByVal nOption As Integer) As Boolean

@@ -14,6 +14,10 @@ Public Class FormDriver
     Private ReadOnly m_out As New StringWriter
     Private ReadOnly m_oldOut As TextWriter = Console.Out
     Public ReadOnly Form As Form
+    ''' <summary>
+    ''' Whether the form's Load left its device timer running.
+    ''' </summary>
+    Public ReadOnly TimerStarted As Boolean
 
     ''' <summary>
     ''' Writes the device script (Nothing: no device), opens the form and runs its Load.
@@ -29,6 +33,7 @@ Public Class FormDriver
         Me.Form = form
         form.Show()
         ' The test raises the device timer's ticks itself, also while a modal window is open.
+        TimerStarted = Ctl(Of Timer)("tmrDevice").Enabled
         Ctl(Of Timer)("tmrDevice").Enabled = False
     End Sub
 

@@ -396,14 +396,16 @@ Public Class LineTestTests
             drv.Click("btnVocPlay")
             Text(drv, "txtVocPlayLevel").Text = "70"
             drv.Click("btnVocPlayLevel")
+            Text(drv, "txtVocPlayLevel").Text = "5"
             drv.Click("btnVocPlayLevelGet")
+            Assert.Equal("63", Text(drv, "txtVocPlayLevel").Text)
             FormDriver.ChooseFile(Sub() drv.Click("btnVocRecFile"), strRec)
             Text(drv, "txtVocRecTime").Text = "70000"
             drv.Ctl(Of ComboBox)("cmbVocRecDial").SelectedIndex = 12
             drv.Click("btnVocRec")
             drv.Tick()
             drv.Click("btnVocStop")
-            Assert.Equal({"eXe> 音声再生開始<" & SAMPLE & ">", "Cmd> 音声再生完了(再生データ満了)", "eXe> 音声再生開始<内部>", "Cmd> 音声再生完了(再生データ満了)", "eXe> 音声再生ファイル不存在", "eXe> 再生レベル設定<63>", "eXe> 再生レベル設定<63>",
+            Assert.Equal({"eXe> 音声再生開始<" & SAMPLE & ">", "Cmd> 音声再生完了(再生データ満了)", "eXe> 音声再生開始<内部>", "Cmd> 音声再生完了(再生データ満了)", "eXe> 音声再生ファイル不存在", "eXe> 再生レベル設定<63>", "eXe> 再生レベル取得<63>",
                           "eXe> 音声録音開始<" & strRec & ">", "Cmd> 音声録音完了(録音時間満了)", "eXe> 音声転送停止要求"}, Logged(drv))
             Assert.Contains(String.Join(NL, "SetVoiceInfo(1, 1, 0, 0)", "SetVoiceInfo(1, 1, 1, 0)", "SetLevel(1, 1, 0, 42)", "StartStreamPlay(1, 1, " & SAMPLE & ", -32750)"), drv.Output)
             Assert.Contains("StartFixedPlay(1, 1, {1 1 2}, 3, -32750)", drv.Output)
