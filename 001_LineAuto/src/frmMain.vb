@@ -382,7 +382,7 @@ Public Class frmMain
 
                 '受信データによる処理実行
                 Select Case chlCmd.wCommand
-                    Case &H8012S                            '音声再生停止
+                    Case Wtmx.VOICEENDCMD                   '音声再生停止
                         '再生結果を確認
                         strInfo = ""
                         nPos = 0
@@ -561,14 +561,14 @@ Public Class frmMain
             End If
 
             'ページ先頭のチャネルの場合
-            If chlInfoItem.nNumber Mod 4 = 1 Then
+            If chlInfoItem.nNumber Mod CHLMON_LINE_MAX = 1 Then
                 '新しいタブページを生成する
                 tabPage = New TabPage
                 tabPage.Location = pageChlMon.Location          'ページの座標
                 tabPage.Size = pageChlMon.Size                  'ページの大きさ
                 tabPage.Font = pageChlMon.Font                  'ページのフォント
                 tabPage.BackColor = pageChlMon.BackColor        'ページの背景色
-                tabPage.Tag = (chlInfoItem.nNumber - 1) Mod 4   'チャネル情報
+                tabPage.Tag = (chlInfoItem.nNumber - 1) Mod CHLMON_LINE_MAX 'チャネル情報
                 nChlTop = chlInfoItem.nNumber                   'ページの下限チャネル番号
                 nChlEnd = chlInfoItem.nNumber + CHLMON_LINE_MAX - 1 'ページの上限チャネル番号
                 If nChlEnd > m_chlInfo.LastNumber Then
@@ -578,7 +578,7 @@ Public Class frmMain
             End If
             ' Slot 0 is the real template button. The other slots are labels used only for their
             ' position, size and tab order.
-            btnTemp = btnCtrls(((chlInfoItem.nNumber - 1) Mod 4))       'ボタンコントロール群から得る雛形
+            btnTemp = btnCtrls(((chlInfoItem.nNumber - 1) Mod CHLMON_LINE_MAX))       'ボタンコントロール群から得る雛形
 
             'チャネルボタンを作成し, コントロール・プロパティを設定する
             btnItem = New Button
@@ -598,7 +598,7 @@ Public Class frmMain
             tipMain.SetToolTip(btnItem, tipMain.GetToolTip(btnChlNum1))
 
             'チャネル情報モニタを作成し, コントロール・プロパティを設定する
-            lstTemp = lstCtrls(((chlInfoItem.nNumber - 1) Mod 4)) '雛形
+            lstTemp = lstCtrls(((chlInfoItem.nNumber - 1) Mod CHLMON_LINE_MAX)) '雛形
             lstItem = New ListView
             lstItem.TabIndex = lstTemp.TabIndex                 'TAB巡回
             lstItem.Location = lstTemp.Location                 'リストコントロールの座標
@@ -624,7 +624,7 @@ Public Class frmMain
             tabPage.Controls.Add(btnItem)
             tabPage.Controls.Add(lstItem)
             '一杯になったら,ページに追加してタブページ生成情報を初期化する
-            If chlInfoItem.nNumber Mod 4 = 0 Then
+            If chlInfoItem.nNumber Mod CHLMON_LINE_MAX = 0 Then
                 tabChlMon.TabPages.Add(tabPage)
                 tabPage = Nothing
             End If

@@ -72,7 +72,7 @@ Partial Public Class frmMain
             End If
 
             Select Case (msg.wCommand)
-                Case &H8012S
+                Case Wtmx.VOICEENDCMD
                     If (chl.nVocStat <> CHLVOC.None) Then
                         nMonMsg = Wtmx.GetVoiceState(m_hWtmx, chl.nNumber, nState)
 

@@ -221,7 +221,7 @@ Partial Public Class frmMain
         ' Kind 0 leaves "相手" with no kind word before the numbers.
         Case 0
         Case 1
-          If (calledLine.cBoardKind = 1) Then
+          If (calledLine.cBoardKind = CHLKIND.Tel) Then
             strText = strText + "局線"
           Else
             strText = strText + "内線"
@@ -392,9 +392,9 @@ Partial Public Class frmMain
       If (chlCmd.caData(0) = 0) Then
         Dim strKind As String
         Select Case chlCmd.caData(2)
-          Case 1
+          Case CHLKIND.Tel
             strKind = "内線"
-          Case 0, 2, 3
+          Case CHLKIND.Line, CHLKIND.Ins64, CHLKIND.Ins1500
             strKind = "局線"
           Case Else
             strKind = chlCmd.caData(2).ToString()
@@ -738,7 +738,7 @@ Partial Public Class frmMain
       For nChlNum = 0 To m_chlInfo.Length - 1
         ' Channel 0 carries device messages, so only channels above 0 with a line state other than
         ' None get a separator.
-        If (nChlNum > 0) And (m_chlInfo(nChlNum).nLineStat > 0) Then
+        If (nChlNum > 0) And (m_chlInfo(nChlNum).nLineStat > CHLLINE.None) Then
           SetChlMonText(nChlNum, "----------------------------------------", MONKIND.None)
         End If
         m_chlInfo(nChlNum).nLineStat = CHLLINE.None

@@ -492,7 +492,7 @@ Partial Public Class frmMain
             chlInfo = m_chlInfo(nChlNum)
             ' A page starts at channels 1, 5, 9 and so on. With a table length of 10, the pages
             ' cover 1-4, 5-8 and 9, and nTo is cut back to the last index.
-            If (nChlNum Mod 4) = 1 Then
+            If (nChlNum Mod CHLMON_PAGE_CHL) = 1 Then
                 pageNew = New TabPage
                 pageNew.Location = pageChlMon.Location
                 pageNew.Size = pageChlMon.Size
@@ -501,12 +501,12 @@ Partial Public Class frmMain
 
                 Dim nFrom, nTo As Integer
                 nFrom = nChlNum
-                nTo = nChlNum + 4 - 1
+                nTo = nChlNum + CHLMON_PAGE_CHL - 1
                 If (nTo >= m_chlInfo.Length) Then nTo = m_chlInfo.Length - 1
                 pageNew.Text = String.Format("{0}～{1}", m_chlInfo(nFrom).nNumber, m_chlInfo(nTo).nNumber)
             End If
 
-            chkInfo = ctrlChk((nChlNum - 1) Mod 4)
+            chkInfo = ctrlChk((nChlNum - 1) Mod CHLMON_PAGE_CHL)
             chkDisp = New CheckBox
             chkDisp.TabIndex = chkInfo.TabIndex
             chkDisp.Location = chkInfo.Location
@@ -517,7 +517,7 @@ Partial Public Class frmMain
             chkDisp.TextAlign = chkChlNum1.TextAlign
             AddHandler chkDisp.Click, AddressOf chkChlNum_Click
 
-            lstInfo = ctrlList((nChlNum - 1) Mod 4)
+            lstInfo = ctrlList((nChlNum - 1) Mod CHLMON_PAGE_CHL)
             lstDisp = New ListView
             lstDisp.TabIndex = lstInfo.TabIndex
             lstDisp.Location = lstInfo.Location
@@ -542,7 +542,7 @@ Partial Public Class frmMain
             pageNew.Controls.Add(lstDisp)
 
             ' A full page is added here; a partly filled last page is added after the loop.
-            If (nChlNum Mod 4) = 0 Then
+            If (nChlNum Mod CHLMON_PAGE_CHL) = 0 Then
                 tabChlMon.TabPages.Add(pageNew)
                 pageNew = Nothing
             End If
