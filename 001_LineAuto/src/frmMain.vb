@@ -37,7 +37,7 @@ Public Class frmMain
     ''' <param name="e">イベント・パラメータ</param>
     ''' <remarks></remarks>
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim ret As Integer, nPos As Integer
+        Dim nPlayNum As Integer, nPos As Integer
 
         Me.SuspendLayout()
         '音声編集ボックス管理テーブル作成
@@ -68,12 +68,12 @@ Public Class frmMain
         End If
 
         '音声ファイル名を設定
-        ret = 0
-        While ret <= m_txtPlayFileTbl.Length - 1
+        nPlayNum = 0
+        While nPlayNum <= m_txtPlayFileTbl.Length - 1
             ' The defaults are Sample0.wav to Sample4.wav in the program directory, one for each
             ' play-file box.
-            m_txtPlayFileTbl(ret).Text = String.Format("{0}Sample{1}.wav", m_strProgDir, ret)
-            ret += 1
+            m_txtPlayFileTbl(nPlayNum).Text = String.Format("{0}Sample{1}.wav", m_strProgDir, nPlayNum)
+            nPlayNum += 1
         End While
 
         'チャネルモニタ制御の初期処理
@@ -350,7 +350,7 @@ Public Class frmMain
     ''' <remarks></remarks>
     Private Sub tmrDevice_Tick(sender As Object, e As EventArgs) Handles tmrDevice.Tick
         Dim chlCmd As Wtmx.CHLCMD, chlInfoItem As CHL_TBL.INFO
-        Dim strText As String, nPlayNum, nRet As Integer, nPos As Integer, strInfo As String
+        Dim strText As String, nRet As Integer, nPos As Integer, strInfo As String
 
         ' While the device is absent the timer polls every ATTACH_TIME (1000 ms). Once it is
         ' attached the timer drops to DETACH_TIME (10 ms) so that channel commands are drained
@@ -481,9 +481,9 @@ Public Class frmMain
                             ' GetDialInpEndText. For example "ダイヤル入力桁数満了 = 01" gives "01". When no
                             ' digits were entered the text ends in "= ", so the result is an empty
                             ' string.
-                            nPlayNum = strText.LastIndexOf(" ")
-                            If nPlayNum >= 0 Then
-                                chlInfoItem.strDialNum = strText.Substring(nPlayNum + 1)
+                            nPos = strText.LastIndexOf(" ")
+                            If nPos >= 0 Then
+                                chlInfoItem.strDialNum = strText.Substring(nPos + 1)
                             Else
                                 chlInfoItem.strDialNum = ""
                             End If
@@ -833,43 +833,43 @@ Public Class frmMain
     ''' <param name="nStage">次のステージ番号</param>
     ''' <remarks></remarks>
     Private Function NextStage(ByRef chlInfoItem As CHL_TBL.INFO, nStage As CHLSTAGE) As Boolean
-        Dim bRet As Boolean, strTemp As String, lbd As CHLSTAGE
+        Dim bRet As Boolean, strTemp As String, nNextStage As CHLSTAGE, nPrevStage As Integer
         Dim nPlayNum As Integer, ctlPlayNum As TextBox, nOption As Integer
 
         '引数の保存
-        lbd = nStage : nOption = chlInfoItem.nStage
+        nNextStage = nStage : nPrevStage = chlInfoItem.nStage
 
         bRet = True
 
         '次の段階への遷移を行う
         While True
-            ' NextProc is resolved from nOption, the stage just finished. For example, Connect
+            ' NextProc is resolved from nPrevStage, the stage just finished. For example, Connect
             ' resolves to HeadPlay, HeadPlay to DialInp, DialInp to DialPlay, and any stage from
             ' DialPlay up to Disconnect resolves to Disconnect. Anything else, including
             ' Disconnect itself, falls back to Waiting.
-            If lbd = CHLSTAGE.NextProc Then
-                Select Case nOption
+            If nNextStage = CHLSTAGE.NextProc Then
+                Select Case nPrevStage
                     Case CHLSTAGE.Waiting                           '着信待機完了後なら着信応答..
-                        lbd = CHLSTAGE.Connect
+                        nNextStage = CHLSTAGE.Connect
                     Case CHLSTAGE.Connect                           '着信応答・発信応答完了後なら冒頭案内再生..
-                        lbd = CHLSTAGE.HeadPlay
+                        nNextStage = CHLSTAGE.HeadPlay
                     Case CHLSTAGE.HeadPlay                          '冒頭案内再生完了後ならダイヤル入力..
-                        lbd = CHLSTAGE.DialInp
+                        nNextStage = CHLSTAGE.DialInp
                     Case CHLSTAGE.DialInp                           'ダイヤル入力完了後なら応答案内再生..
-                        lbd = CHLSTAGE.DialPlay
+                        nNextStage = CHLSTAGE.DialPlay
                     Case CHLSTAGE.DialPlay TO (CHLSTAGE.Disconnect - 1) '案内再生完了後なら切断..
-                        lbd = CHLSTAGE.Disconnect
+                        nNextStage = CHLSTAGE.Disconnect
                     Case Else                                       'それ以外なら着信待機..
-                        lbd = CHLSTAGE.Waiting
+                        nNextStage = CHLSTAGE.Waiting
                 End Select
             End If
 
-            Select Case lbd
+            Select Case nNextStage
                 Case CHLSTAGE.Waiting                               '着信待機
                     ' The comparison with Calling depends on the enum order. Any stage below
                     ' Calling counts as already waiting, so monitoring is armed only once, when a
                     ' channel comes back from a call or from a release.
-                    If nOption < CHLSTAGE.Calling Then              '既に待機中の場合は何もしない
+                    If nPrevStage < CHLSTAGE.Calling Then           '既に待機中の場合は何もしない
                         Exit While
                     End If
                     '着信監視
@@ -884,7 +884,7 @@ Public Class frmMain
                     bRet = Wtmx.SetVoiceInfo(m_hWtmx, chlInfoItem.nNumber, 1, 0)
                     ' Connect does not stop the loop. In the same call the channel moves on
                     ' through NextProc to HeadPlay and starts the opening greeting.
-                    nOption = lbd : lbd = CHLSTAGE.NextProc
+                    nPrevStage = nNextStage : nNextStage = CHLSTAGE.NextProc
                 Case CHLSTAGE.HeadPlay                              '冒頭案内再生
                     ' When playback starts, the channel stays at HeadPlay until the playback-stop
                     ' event in tmrDevice_Tick calls NextStage with NextProc. If playback fails to
@@ -892,26 +892,26 @@ Public Class frmMain
                     If StartPlay(chlInfoItem, 0) Then               '再生開始した場合
                         Exit While
                     End If
-                    nOption = lbd : lbd = CHLSTAGE.NextProc         '再生開始失敗の場合は遷移
+                    nPrevStage = nNextStage : nNextStage = CHLSTAGE.NextProc '再生開始失敗の場合は遷移
                 Case CHLSTAGE.DialInp                               'ダイヤル入力
-                    nPlayNum = 0                                    '入力オプション
+                    nOption = 0                                     '入力オプション
                     If chlInfoItem.p_bDialSound Then
                         ' &H100 is added to the dial-input options when the signal-tone box is
                         ' checked.
-                        nPlayNum += &H100                           '信号音
+                        nOption += &H100                            '信号音
                     End If
                     chlInfoItem.strDialNum = ""                     'ダイヤル番号
                     bRet = Wtmx.InitDialInp _
                     ( _
                         m_hWtmx, chlInfoItem.nNumber, 1, _
-                        chlInfoItem.p_nDialLen, chlInfoItem.p_nDialTime, chlInfoItem.p_nDialTime, nPlayNum _
+                        chlInfoItem.p_nDialLen, chlInfoItem.p_nDialTime, chlInfoItem.p_nDialTime, nOption _
                     )
                     ' When InitDialInp rejects the options, the loop continues to DialPlay with
                     ' strDialNum still empty. That normally plays file #4, unless one of the
                     ' dial-number boxes is also empty and so matches.
                     If bRet = False Then                            '失敗ならばダイヤル入力無し
                         SetChlMonText(chlInfoItem, "ダイヤル入力オプション不正")
-                        nOption = lbd : lbd = CHLSTAGE.NextProc
+                        nPrevStage = nNextStage : nNextStage = CHLSTAGE.NextProc
                         Continue While
                     End If
 
@@ -935,15 +935,15 @@ Public Class frmMain
                     If StartPlay(chlInfoItem, nPlayNum) Then           '再生開始
                         Exit While
                     End If
-                    nOption = lbd : lbd = CHLSTAGE.NextProc         '再生開始失敗の場合は遷移
+                    nPrevStage = nNextStage : nNextStage = CHLSTAGE.NextProc '再生開始失敗の場合は遷移
                 Case CHLSTAGE.Disconnect                            '回線開放
                     ' A release is done only from Connect up to, but not including, Disconnect.
                     ' After the release, NextProc from Disconnect resolves to Waiting, which turns
                     ' monitoring back on.
-                    If nOption >= CHLSTAGE.Connect And nOption < CHLSTAGE.Disconnect Then
+                    If nPrevStage >= CHLSTAGE.Connect And nPrevStage < CHLSTAGE.Disconnect Then
                         bRet = Wtmx.ReleaseLine(m_hWtmx, chlInfoItem.nNumber, 0, 0)
                         SetChlMonText(chlInfoItem, "回線開放")
-                        nOption = lbd : lbd = CHLSTAGE.NextProc
+                        nPrevStage = nNextStage : nNextStage = CHLSTAGE.NextProc
                     Else
                         '通話中でない場合は何もしない
                         Exit Function
@@ -953,10 +953,10 @@ Public Class frmMain
             End Select
         End While
 
-        ' Every path that leaves the loop with Exit While lands here, so the stage left in lbd
-        ' becomes the channel's stage. The Disconnect branch that uses Exit Function skips this
-        ' line, so the stage is left unchanged when the channel is not in a call.
-        chlInfoItem.nStage = lbd
+        ' Every path that leaves the loop with Exit While lands here, so the stage left in
+        ' nNextStage becomes the channel's stage. The Disconnect branch that uses Exit Function
+        ' skips this line, so the stage is left unchanged when the channel is not in a call.
+        chlInfoItem.nStage = nNextStage
     End Function
 
     ''' <summary>

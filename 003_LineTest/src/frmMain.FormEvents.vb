@@ -102,7 +102,7 @@ Partial Public Class frmMain
     Private Shared ReadOnly m_idsCableLineTbl() As IDSTR = { _
         New IDSTR(1, "回線ケーブル接続"), _
         New IDSTR(2, "回線ケーブル未接続")}
-    Private Shared ReadOnly m_idsExtInSingnalTbl() As IDSTR = { _
+    Private Shared ReadOnly m_idsExtInSignalTbl() As IDSTR = { _
         New IDSTR(0, "入力端子#1"), _
         New IDSTR(1, "入力端子#2")}
     ''' <summary>

@@ -850,7 +850,7 @@ NextChl:
         Dim nFlag, nFlag2 As Integer
         Dim nID, nType, nLength As Integer
         Dim textTime As System.Windows.Forms.TextBox
-        Dim nTime As Integer
+        Dim nField As Integer
         Dim strText As String
 
         'フラグ処理
@@ -893,9 +893,9 @@ NextChl:
 
         nFlag2 = 1
         ' Check box bit n selects anFlags(n): 1, 16, 256 or 65536.
-        For Each nTime In anFlags
+        For Each nField In anFlags
             If (nID And nFlag2) <> 0 Then
-                nFlag = nFlag Or nTime
+                nFlag = nFlag Or nField
             End If
             nFlag2 = nFlag2 << 1
         Next

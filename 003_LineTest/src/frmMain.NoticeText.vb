@@ -30,10 +30,10 @@ Partial Public Class frmMain
     ''' Nothing when no entry matches. The table itself must not be Nothing.
     ''' </summary>
     Public Shared Function FindIndex(ByVal idStrTbl() As IDSTR, ByVal nIndex As Integer) As IDSTR
-      Dim idel As IDSTR
-      For Each idel In idStrTbl
-        If (idel.nIndex = nIndex) Then
-          Return idel
+      Dim idsItem As IDSTR
+      For Each idsItem In idStrTbl
+        If (idsItem.nIndex = nIndex) Then
+          Return idsItem
         End If
       Next
       Return Nothing
@@ -270,7 +270,7 @@ Partial Public Class frmMain
   End Sub
 
   Private Sub GetExtInSignalText(ByRef chlCmd As Wtmx.CHLCMD, ByRef strText As String)
-    Dim idsName As IDSTR = IDSTR.FindIndex(m_idsExtInSingnalTbl, chlCmd.caData(0))
+    Dim idsName As IDSTR = IDSTR.FindIndex(m_idsExtInSignalTbl, chlCmd.caData(0))
 
     If (idsName Is Nothing) Then
       strText = String.Format("入力端子({0})", chlCmd.caData(0))
