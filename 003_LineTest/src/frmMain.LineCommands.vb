@@ -1014,7 +1014,7 @@ NextChl:
         'トーンレベル
         byLevel = GetToneLevelVal(chkFreeMod.Checked)
 
-        If (Wtmx.OutFreeTone(m_hWtmx, m_nCtrlChl, nFreq, byLevel, 0, CByte(0), anTime(0), anTime(1), anTime(2), anTime(3))) Then
+        If (Wtmx.OutFreeTone(m_hWtmx, m_nCtrlChl, nFreq, byLevel, 0, 0, anTime(0), anTime(1), anTime(2), anTime(3))) Then
             strFreq = "任意トーン送出<" & strText & ">"
 
             SetChlMonText(m_nCtrlChl, strFreq, MONKIND.Exe)

@@ -247,7 +247,6 @@ Partial Public Class frmMain
   End Sub
 
   Private Sub GetVideoLineText(ByRef chlCmd As Wtmx.CHLCMD, ByRef strText As String)
-    Dim chlKind As CHLKIND = CType(chlCmd.caData(0), CHLKIND)
     ' The text is chosen by caData(2), not by the channel kind in caData(0).
     Dim idsName As IDSTR = IDSTR.FindIndex(m_idsVideoLineTbl, chlCmd.caData(2))
 
@@ -514,7 +513,7 @@ Partial Public Class frmMain
     End If
     bChlNum = (nChlNumCnt > 0)
 
-    idsName = IDSTR.FindIndex(m_idsMixFuncTbl, CInt(func))
+    idsName = IDSTR.FindIndex(m_idsMixFuncTbl, func)
     If (idsName Is Nothing) Then
       ' Formatting an enum prints its member name, e.g. "Combine".
       strText = String.Format("ﾁｬﾈﾙ結合({0})<{1}> = ", func, nGroupNum)

@@ -298,10 +298,10 @@ Partial Public Class frmMain
                  Handles btnInsRewrite_0.Click, btnInsRewrite_1.Click
         ' Entry N must match the radio button with ID N in the rdoInsCalled_0 group, because
         ' GetSelRadioButton's result indexes this array.
-        Dim arrInsCode() As Byte = {CByte(CHLINS.CHL_ID), CByte(CHLINS.IN_TYPE), _
-                                    CByte(CHLINS.PGM_VER), CByte(CHLINS.HARD_VER), _
-                                    CByte(CHLINS.ANI_INFO), CByte(CHLINS.ANI_CALLER), _
-                                    CByte(CHLINS.ANI_BELL), CByte(CHLINS.TRUNK_GRP)}
+        Dim arrInsCode() As Byte = {CHLINS.CHL_ID, CHLINS.IN_TYPE, _
+                                    CHLINS.PGM_VER, CHLINS.HARD_VER, _
+                                    CHLINS.ANI_INFO, CHLINS.ANI_CALLER, _
+                                    CHLINS.ANI_BELL, CHLINS.TRUNK_GRP}
         ' Button ID 0 rewrites the selected item; ID 1 deletes it and needs no value.
         Dim nButtonNum As Integer = GetControlID(DirectCast(sender, Control))
         Dim nButtonSel As Integer = GetSelRadioButton(rdoInsCalled_0)
