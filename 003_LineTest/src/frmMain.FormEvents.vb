@@ -11,24 +11,6 @@ Imports WtMx6Lib.Wtmx
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Constant define"
-
-#End Region
-
-#Region "Controls"
-
-#End Region
-
-#Region "frmMain class instance variable"
-
-#End Region
-
-#Region "frmMain class instance variable"
-
-    ' チャネル単位に管理する変数
-
-#End Region
-
 #Region "Module member variables"
 
 #Region "ボード種別"

@@ -5,7 +5,7 @@ Imports System.Threading
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Winodows フォーム デザイナで生成されたコード "
+#Region " Windows フォーム デザイナで生成されたコード "
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()

@@ -3,8 +3,6 @@ Imports WtMx6Lib
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Dim m_nDllVer As Integer = 0
     Dim m_hWtmx As Integer = -1
     ''' <summary>

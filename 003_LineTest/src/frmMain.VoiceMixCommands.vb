@@ -3,12 +3,6 @@ Imports WtMx6Lib
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    '***************************************************************************
-    '           定数定義
-    '***************************************************************************
-    '
-
-
     Private Sub btnToneMelody_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
                  Handles btnToneMelody.Click
         Dim nLevel As Byte = GetToneLevelVal(False)
