@@ -326,8 +326,6 @@ Public Class frmMain
 									Case 19	' チャネル起動完了
 										' 無処理
 								End Select
-								If chlCmd.dwSize >= WtMx6Lib.Wtmx.CHLCMD.CalcSize(calledInfo.Size) And (calledInfo.cConnChlNum > 0 Or calledInfo.cConnGroupNum > 0) Then
-								End If
 								' Statuses 5 and 16 to 19 leave the text empty, so the status and
 								' time columns keep their previous values.
 								If strText <> "" Then
@@ -380,8 +378,6 @@ Public Class frmMain
 									Case 19	' チャネル起動完了
 										' 無処理
 								End Select
-								If chlCmd.dwSize >= WtMx6Lib.Wtmx.CHLCMD.CalcSize(dialInfo.Size) And (dialInfo.cConnChlNum > 0 Or dialInfo.cConnGroupNum > 0) Then
-								End If
 								If strText <> "" Then
 									SetChlMonStat(lstItem, strText, MONTIME.Show)					' 回線状態表示
 								End If
